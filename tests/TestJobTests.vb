@@ -1,0 +1,105 @@
+Imports System.IO
+Imports System.Linq
+Imports Xunit
+
+Public Class TestJobTests
+    Inherits FormTest
+
+    Public Sub New()
+        Execute("INSERT INTO olletest VALUES " &
+                "(1,'English','Verbs','Past of go?','went','goed','gone','going'), (2,'English','Verbs','Past of see?','saw','seed','seen','sees'), " &
+                "(3,'English','Verbs','Past of eat?','ate','eated','eaten','eats'), (4,'English','Nouns','Plural of mouse?','mice','mouses','mices','mouse'), " &
+                "(5,'German','Artikel','Haus?','das','der','die','den'), (6,'English','Nouns','Plural of foot?','feet','foots','feets','foot')")
+    End Sub
+
+    Private Shared Function Options(ByVal test As Test) As OpenNETCF.Windows.Forms.Button2()
+        Return {test.Option0, test.Option1, test.Option2, test.Option3}
+    End Function
+
+    Private Shared Sub Answer(ByVal test As Test, ByVal text As String)
+        Options(test).Single(Function(b) b.Text = text).PerformClick()
+    End Sub
+
+    Private Shared Function StartNew() As Choose
+        MainMenu().StartNewButton.PerformClick()
+        Return Shown(Of Choose)()
+    End Function
+
+    ''' <summary>
+    ''' Clicks the row of that language and topic on the Start new screen.
+    ''' </summary>
+    Private Shared Function Open(ByVal choose As Choose, ByVal pair As String) As Test
+        Dim rows = CType(choose.DataGrid1.DataSource, DataView).Cast(Of DataRowView).Select(Function(r) r(0) & "/" & r(1)).ToList()
+        choose.DataGrid1.CurrentCell = New DataGridCell(rows.IndexOf(pair), 0)
+        GetType(Control).GetMethod("OnClick", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).Invoke(choose.DataGrid1, {EventArgs.Empty})
+        Return Shown(Of Test)()
+    End Function
+
+    <Fact()> Public Sub StartNewListsEachPairAndARowOpensItsTest()
+        Dim choose As Choose = StartNew()
+        Dim view As DataView = choose.DataGrid1.DataSource
+        Dim pairs = view.Cast(Of DataRowView).Select(Function(r) r(0) & "/" & r(1)).ToList()
+        Assert.Equal({"English/Nouns", "English/Verbs", "German/Artikel"}, pairs.OrderBy(Function(p) p))
+
+        Dim test As Test = Open(choose, "English/Nouns")
+        Assert.Equal({"English", "Nouns"}, {SelectedLanguage, SelectedTopic})
+        Assert.Equal("Plural of mouse?", test.Ques.Text)
+        Assert.Equal("Question: 1/2 Correct: 0", test.StatusBar1.Text)
+    End Sub
+
+    <Fact()> Public Sub DatabaseThatCannotOpenShowsFatalError()
+        MainMenu()
+        File.Delete(Path.Combine(Folder, "My Documents", "evtanex.sdf"))
+        Global.OLLE.My.MyProject.Forms.Welcome.StartNewButton.PerformClick()
+        Assert.Equal("Database fatal error!", Shown(Of Choose)().StatusBar1.Text)
+    End Sub
+
+    <Fact()> Public Sub RightAnswersScoreInIdOrderUntilTheTestIsCompleted()
+        Dim test As Test = Open(StartNew(), "English/Verbs")
+        Dim questions = {("Past of go?", "went"), ("Past of see?", "saw"), ("Past of eat?", "ate")}
+        For n As Integer = 0 To 2
+            Assert.Equal(questions(n).Item1, test.Ques.Text)
+            Assert.Equal("Question: " & n + 1 & "/3 Correct: " & n, test.StatusBar1.Text)
+            Answer(test, questions(n).Item2)
+        Next
+        Assert.Equal("Test completed! Press OK to go back to main menu!", test.Ques.Text)
+        Assert.Equal("Question: 3/3 Correct: 3", test.StatusBar1.Text)
+        Assert.All(Options(test), Sub(b) Assert.False(b.Visible))
+    End Sub
+    <Fact()> Public Sub WrongAnswerScoresNothingAndLeavesChosenAndRightAnswerUntilNext()
+        Dim test As Test = Open(StartNew(), "English/Verbs")
+        Answer(test, "gone")
+
+        Assert.Equal({"gone", "went"}, Options(test).Where(Function(b) b.Visible).Select(Function(b) b.Text).OrderBy(Function(t) t))
+        For Each b In Options(test).Where(Function(o) o.Visible)
+            Assert.False(b.Enabled)
+            If b.Text = "gone" Then Assert.Equal(Color.Silver, b.DisabledForeColor) Else Assert.Equal(Color.Red, b.DisabledBorderColor)
+        Next
+        Assert.True(test.NextButton.Visible)
+
+        test.NextButton.PerformClick()
+        Assert.Equal("Past of see?", test.Ques.Text)
+        Assert.Equal("Question: 2/3 Correct: 0", test.StatusBar1.Text)
+        Assert.All(Options(test), Sub(b) Assert.True(b.Visible AndAlso b.Enabled AndAlso b.DisabledBorderColor = Color.White))
+    End Sub
+
+    <Fact()> Public Sub ClosedTestResumesThroughContinueAndCompletedOneClearsIt()
+        Dim test As Test = Open(StartNew(), "English/Verbs")
+        Answer(test, "went")
+        test.Close()
+        Assert.Equal({"1", "2", "3"}, CStr(Setting("qs")).Split("#"c).Where(Function(q) q <> "").ToArray())
+
+        Dim menu As Welcome = Shown(Of Welcome)()
+        Assert.True(menu.ContinueButton.Enabled)
+        menu.ContinueButton.PerformClick()
+        test = Shown(Of Test)()
+        Assert.Equal("Past of see?", test.Ques.Text)
+        Assert.Equal("Question: 2/3 Correct: 1", test.StatusBar1.Text)
+
+        Answer(test, "saw")
+        Answer(test, "ate")
+        test.Close()
+        Assert.Equal("", Setting("qs"))
+        Assert.False(Shown(Of Welcome)().ContinueButton.Enabled)
+    End Sub
+End Class
