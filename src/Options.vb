@@ -20,16 +20,16 @@ Public Class Options
         Call Set_resolution()
         ' Creating the key with an empty e-mail on first run lets the read below find it, and the
         ' empty value replaces the designer's placeholder text.
-        If Registry.CurrentUser.OpenSubKey("\Software\Evtanex.com") Is Nothing Then
-            Registry.CurrentUser.CreateSubKey("\Software\Evtanex.com").SetValue("email", "")
+        If Registry.CurrentUser.OpenSubKey("Software\Evtanex.com") Is Nothing Then
+            Registry.CurrentUser.CreateSubKey("Software\Evtanex.com").SetValue("email", "")
         End If
-        LoginEmail.Text = Registry.CurrentUser.OpenSubKey("\Software\Evtanex.com").GetValue("email")
+        LoginEmail.Text = Registry.CurrentUser.OpenSubKey("Software\Evtanex.com").GetValue("email")
     End Sub
 
     Private Sub Options_Closing(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MyBase.Closing
         ' CreateSubKey also opens an existing key, so this saves whatever the box holds, even when
         ' empty.
-        Registry.CurrentUser.CreateSubKey("\Software\Evtanex.com").SetValue("email", LoginEmail.Text)
+        Registry.CurrentUser.CreateSubKey("Software\Evtanex.com").SetValue("email", LoginEmail.Text)
         Dim frm2 As New Welcome
         frm2.Show()
         Me.Hide()

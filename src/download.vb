@@ -83,7 +83,7 @@ Public Class download
 
         Dim Mach_Key As New Guid()
         Dim RequestString As Object
-        RequestString = "http://www.vendor.example/olletestdownload.php?lang=" + Lang + "&email=" + Registry.CurrentUser.OpenSubKey("\Software\Evtanex.com").GetValue("email") + "&machid="
+        RequestString = "http://www.vendor.example/olletestdownload.php?lang=" + Lang + "&email=" + Registry.CurrentUser.OpenSubKey("Software\Evtanex.com").GetValue("email") + "&machid="
         Mach_Key = DeviceManagement.GetDeviceGuid()
         Dim Uri As New Uri(RequestString + Mach_Key.ToString)
 

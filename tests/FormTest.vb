@@ -30,16 +30,16 @@ Public MustInherit Class FormTest
     End Sub
 
     ''' <summary>
-    ''' Runs SQL on the test's database file, bypassing the program.
+    ''' Runs SQL on the test's database file, bypassing the program, and gives the first value it reads.
     ''' </summary>
-    Protected Sub Execute(ByVal sql As String)
+    Protected Function Execute(ByVal sql As String) As Object
         Using conn As New SqliteConnection("Data Source=" & Path.Combine(Folder, "My Documents", "evtanex.sdf"))
             conn.Open()
             Using cmd As New SqliteCommand(sql, conn)
-                cmd.ExecuteNonQuery()
+                Return cmd.ExecuteScalar()
             End Using
         End Using
-    End Sub
+    End Function
 
     Protected Shared Function Setting(ByVal name As String) As Object
         Return Registry.CurrentUser.OpenSubKey(Keys(1)).GetValue(name)
