@@ -3,8 +3,7 @@
 # the vendor's server on 127.0.0.1:$OLLE_SERVER_PORT (8080 unless set) as its HTTP proxy.
 set -e
 cd "$(dirname "$0")"
-dotnet build src -nologo -v q
-dotnet build stubs/VendorServer -nologo -v q
+for project in src stubs/VendorServer stubs/HelpViewer; do dotnet build $project -nologo -v q; done
 port=${OLLE_SERVER_PORT:-8080}
 mono stubs/VendorServer/bin/Debug/net48/VendorServer.exe "$port" &
 server=$!

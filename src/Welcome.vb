@@ -147,7 +147,7 @@ Public Class Welcome
 
     Private Sub HelpMenu_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles HelpMenu.Click
         ''''Launch the help screen
-        Help.ShowHelp(Me, "olle.htm")
+        Help.ShowHelp(Me, "OLLE.htm")
     End Sub
 
     Private Sub Set_resolution()
