@@ -53,11 +53,18 @@ Public MustInherit Class FormTest
     End Sub
 
     ''' <summary>
-    ''' The form of that type that the program shows now.
+    ''' The form of that type that the program shows now, once the window manager has activated it.
     ''' </summary>
     Protected Shared Function Shown(Of T As Form)() As T
+        Dim shownForm As T = Nothing
+        For i As Integer = 1 To 250
+            Application.DoEvents()
+            shownForm = Application.OpenForms.OfType(Of T)().LastOrDefault(Function(f) f.Visible)
+            If shownForm IsNot Nothing AndAlso Form.ActiveForm Is shownForm Then Exit For
+            Threading.Thread.Sleep(20)
+        Next
         Pump()
-        Return Application.OpenForms.OfType(Of T)().Last(Function(f) f.Visible)
+        Return shownForm
     End Function
 
     ''' <summary>
