@@ -6,7 +6,6 @@ Imports Mono.Data.Sqlite
 Namespace System.Data.SqlServerCe
 
     <Flags()> Public Enum ResultSetOptions
-        None = 0
         Updatable = 1
         Scrollable = 2
     End Enum
@@ -69,18 +68,15 @@ Namespace System.Data.SqlServerCe
         Friend Sub New(ByVal connection As SqlCeConnection)
             Me.connection = connection
             inner = connection.Inner.CreateCommand()
+            Parameters = New SqlCeParameterCollection(inner.Parameters)
         End Sub
 
-        Public ReadOnly Property Parameters As New SqlCeParameterCollection()
+        Public ReadOnly Property Parameters As SqlCeParameterCollection
 
         ''' <summary>
         ''' Reads every row of the query, or of the table that TableDirect names.
         ''' </summary>
         Public Function ExecuteResultSet(ByVal options As ResultSetOptions) As SqlCeResultSet
-            inner.Parameters.Clear()
-            For Each pair As KeyValuePair(Of String, Object) In Parameters.Values
-                inner.Parameters.AddWithValue(pair.Key, pair.Value)
-            Next
             inner.CommandText = If(CommandType = CommandType.TableDirect, "SELECT * FROM " & CommandText, CommandText)
             Dim table As New DataTable(If(CommandType = CommandType.TableDirect, CommandText, ""))
             Using reader As SqliteDataReader = inner.ExecuteReader()
@@ -91,14 +87,18 @@ Namespace System.Data.SqlServerCe
     End Class
 
     Public Class SqlCeParameterCollection
-        Friend ReadOnly Values As New List(Of KeyValuePair(Of String, Object))
+        Private ReadOnly inner As SqliteParameterCollection
+
+        Friend Sub New(ByVal inner As SqliteParameterCollection)
+            Me.inner = inner
+        End Sub
 
         Public Sub Clear()
-            Values.Clear()
+            inner.Clear()
         End Sub
 
         Public Sub AddWithValue(ByVal parameterName As String, ByVal value As Object)
-            Values.Add(New KeyValuePair(Of String, Object)(parameterName, value))
+            inner.AddWithValue(parameterName, value)
         End Sub
     End Class
 
@@ -158,7 +158,6 @@ Namespace System.Data.SqlServerCe
                 cmd.CommandText = "INSERT INTO " & table.TableName & " VALUES (" & String.Join(", ", names) & ")"
                 cmd.ExecuteNonQuery()
             End Using
-            table.Rows.Add(record.Values)
         End Sub
     End Class
 
