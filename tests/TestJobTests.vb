@@ -26,20 +26,24 @@ Public Class TestJobTests
     End Function
 
     ''' <summary>
+    ''' The rows that the Start new screen lists, as language/topic.
+    ''' </summary>
+    Private Shared Function Pairs(ByVal choose As Choose) As List(Of String)
+        Return CType(choose.DataGrid1.DataSource, DataView).Cast(Of DataRowView).Select(Function(r) CStr(r(0) & "/" & r(1))).ToList()
+    End Function
+
+    ''' <summary>
     ''' Clicks the row of that language and topic on the Start new screen.
     ''' </summary>
     Private Shared Function Open(ByVal choose As Choose, ByVal pair As String) As Test
-        Dim rows = CType(choose.DataGrid1.DataSource, DataView).Cast(Of DataRowView).Select(Function(r) r(0) & "/" & r(1)).ToList()
-        choose.DataGrid1.CurrentCell = New DataGridCell(rows.IndexOf(pair), 0)
+        choose.DataGrid1.CurrentCell = New DataGridCell(Pairs(choose).IndexOf(pair), 0)
         GetType(Control).GetMethod("OnClick", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).Invoke(choose.DataGrid1, {EventArgs.Empty})
         Return Shown(Of Test)()
     End Function
 
     <Fact()> Public Sub StartNewListsEachPairAndARowOpensItsTest()
         Dim choose As Choose = StartNew()
-        Dim view As DataView = choose.DataGrid1.DataSource
-        Dim pairs = view.Cast(Of DataRowView).Select(Function(r) r(0) & "/" & r(1)).ToList()
-        Assert.Equal({"English/Nouns", "English/Verbs", "German/Artikel"}, pairs.OrderBy(Function(p) p))
+        Assert.Equal({"English/Nouns", "English/Verbs", "German/Artikel"}, Pairs(choose).OrderBy(Function(p) p))
 
         Dim test As Test = Open(choose, "English/Nouns")
         Assert.Equal({"English", "Nouns"}, {SelectedLanguage, SelectedTopic})
