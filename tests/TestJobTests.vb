@@ -36,7 +36,14 @@ Public Class TestJobTests
     ''' Clicks the row of that language and topic on the Start new screen.
     ''' </summary>
     Private Shared Function Open(ByVal choose As Choose, ByVal pair As String) As Test
-        choose.DataGrid1.CurrentCell = New DataGridCell(Pairs(choose).IndexOf(pair), 0)
+        Return Tap(choose, Pairs(choose).IndexOf(pair))
+    End Function
+
+    ''' <summary>
+    ''' Taps that row of the Start new screen.
+    ''' </summary>
+    Private Shared Function Tap(ByVal choose As Choose, ByVal row As Integer) As Test
+        choose.DataGrid1.CurrentCell = New DataGridCell(row, 0)
         GetType(Control).GetMethod("OnClick", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).Invoke(choose.DataGrid1, {EventArgs.Empty})
         Return Shown(Of Test)()
     End Function
@@ -49,6 +56,14 @@ Public Class TestJobTests
         Assert.Equal({"English", "Nouns"}, {SelectedLanguage, SelectedTopic})
         Assert.Equal("Plural of mouse?", test.Ques.Text)
         Assert.Equal("Question: 1/2 Correct: 0", test.StatusBar1.Text)
+    End Sub
+
+    <Fact()> Public Sub TapBelowThePairsOpensTheLastPair()
+        Dim choose As Choose = StartNew()
+        Dim listed As List(Of String) = Pairs(choose)
+        Dim test As Test = Tap(choose, listed.Count)
+        Assert.Equal(listed.Last(), SelectedLanguage & "/" & SelectedTopic)
+        Assert.StartsWith("Question: 1/", test.StatusBar1.Text)
     End Sub
 
     <Fact()> Public Sub DatabaseThatCannotOpenShowsFatalError()
