@@ -67,9 +67,9 @@ Public Class TestJobTests
     End Sub
 
     <Fact()> Public Sub DatabaseThatCannotOpenShowsFatalError()
-        MainMenu()
+        Dim menu As Welcome = MainMenu()
         File.Delete(Path.Combine(Folder, "My Documents", "evtanex.sdf"))
-        Global.OLLE.My.MyProject.Forms.Welcome.StartNewButton.PerformClick()
+        menu.StartNewButton.PerformClick()
         Assert.Equal("Database fatal error!", Shown(Of Choose)().StatusBar1.Text)
     End Sub
 
