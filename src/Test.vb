@@ -174,9 +174,9 @@ Public Class Test
         ' otherwise it is kept, so it must match the text set in LoadNext exactly.
         If Ques.Text <> "Test completed! Press OK to go back to main menu!" Then
             Dim s As String = ""
-            ' Writes all 51 slots, each followed by "#", so unused slots become empty fields.
-            ' Example: ids 7 and 12 give "7#12#" then 49 more "#".
-            For I = 0 To 50
+            ' Writes every slot, each followed by "#", so unused slots become empty fields.
+            ' Example: ids 7 and 12 in 51 slots give "7#12#" then 49 more "#".
+            For I = 0 To UBound(qs)
                 s = s & qs(I) & "#"
 
             Next
@@ -231,9 +231,10 @@ Public Class Test
 
             LastRecordNumber = 0
             rs.ReadFirst()
-            ' Copies ids in result order until the one equal to the last row's id; qs holds at
-            ' most 51.
+            ' Copies ids in result order until the one equal to the last row's id; qs grows so
+            ' that an empty slot always follows the last id.
             Do
+                If LastRecordNumber = UBound(qs) Then ReDim Preserve qs(LastRecordNumber + 1)
                 qs(LastRecordNumber) = rs.GetInt64(0)
                 LastRecordNumber += 1
 

@@ -121,4 +121,22 @@ Public Class TestJobTests
         Assert.Equal("", Setting("qs"))
         Assert.False(Shown(Of Welcome)().ContinueButton.Enabled)
     End Sub
+
+    <Fact()> Public Sub TestOfMoreThan51QuestionsRunsResumesAndCompletesWithAllOfThem()
+        Execute("WITH RECURSIVE n(v) AS (SELECT 1 UNION ALL SELECT v + 1 FROM n WHERE v < 52) " &
+                "INSERT INTO olletest SELECT 100 + v, 'Latin', 'Numeri', 'Numerus ' || v || '?', 'right' || v, 'a', 'b', 'c' FROM n")
+        Dim test As Test = Open(StartNew(), "Latin/Numeri")
+        Assert.Equal("Question: 1/52 Correct: 0", test.StatusBar1.Text)
+        Answer(test, "right1")
+        test.Close()
+
+        Shown(Of Welcome)().ContinueButton.PerformClick()
+        test = Shown(Of Test)()
+        Assert.Equal("Question: 2/52 Correct: 1", test.StatusBar1.Text)
+        For n As Integer = 2 To 52
+            Answer(test, "right" & n)
+        Next
+        Assert.Equal("Test completed! Press OK to go back to main menu!", test.Ques.Text)
+        Assert.Equal("Question: 52/52 Correct: 52", test.StatusBar1.Text)
+    End Sub
 End Class
