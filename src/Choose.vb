@@ -71,7 +71,9 @@ Public Class Choose
     ''' </summary>
     Private Sub DataGrid1_CurrentCellChanged(ByVal sender As Object, ByVal e As System.EventArgs) Handles DataGrid1.KeyPress, DataGrid1.DoubleClick, DataGrid1.Click
         ' Column 0 is language and column 1 is topic, matching the SELECT order; both are set
-        ' before Test is created.
+        ' before Test is created. With no pair listed (an empty table, or the database error)
+        ' there is no row to open.
+        If rs Is Nothing OrElse rs.ResultSetView.Count = 0 Then Exit Sub
         SelectedLanguage = Me.DataGrid1.Item(Me.DataGrid1.CurrentCell.RowNumber, 0).ToString
         SelectedTopic = Me.DataGrid1.Item(Me.DataGrid1.CurrentCell.RowNumber, 1).ToString
         Dim betal As New Test

@@ -44,9 +44,16 @@ Public Class TestJobTests
     ''' </summary>
     Private Shared Function Tap(ByVal choose As Choose, ByVal row As Integer) As Test
         choose.DataGrid1.CurrentCell = New DataGridCell(row, 0)
-        GetType(Control).GetMethod("OnClick", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).Invoke(choose.DataGrid1, {EventArgs.Empty})
+        TapGrid(choose)
         Return Shown(Of Test)()
     End Function
+
+    ''' <summary>
+    ''' Taps the Start new screen's grid where its current cell is.
+    ''' </summary>
+    Private Shared Sub TapGrid(ByVal choose As Choose)
+        GetType(Control).GetMethod("OnClick", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).Invoke(choose.DataGrid1, {EventArgs.Empty})
+    End Sub
 
     <Fact()> Public Sub StartNewListsEachPairAndARowOpensItsTest()
         Dim choose As Choose = StartNew()
@@ -66,11 +73,20 @@ Public Class TestJobTests
         Assert.StartsWith("Question: 1/", test.StatusBar1.Text)
     End Sub
 
-    <Fact()> Public Sub DatabaseThatCannotOpenShowsFatalError()
-        Dim menu As Welcome = MainMenu()
+    <Fact()> Public Sub EmptyOrUnreadableDatabaseListsNoPairAndATapOpensNoTest()
+        Execute("DELETE FROM olletest")
+        Dim choose As Choose = StartNew()
+        Assert.Empty(Pairs(choose))
+        TapGrid(choose)
+        choose.Close()
+
+        Dim menu As Welcome = Shown(Of Welcome)()
         File.Delete(Path.Combine(Folder, "My Documents", "evtanex.sdf"))
         menu.StartNewButton.PerformClick()
-        Assert.Equal("Database fatal error!", Shown(Of Choose)().StatusBar1.Text)
+        choose = Shown(Of Choose)()
+        Assert.Equal("Database fatal error!", choose.StatusBar1.Text)
+        TapGrid(choose)
+        Assert.Empty(Application.OpenForms.OfType(Of Test)())
     End Sub
 
     <Fact()> Public Sub RightAnswersScoreInIdOrderUntilTheTestIsCompleted()

@@ -112,8 +112,13 @@ Namespace System.Data.SqlServerCe
             Me.table = table
         End Sub
 
+        ''' <summary>
+        ''' The rows read, to bind to. A row added to this copy would not reach the database, so it
+        ''' takes none; Insert adds them.
+        ''' </summary>
         Public ReadOnly Property ResultSetView As DataView
             Get
+                table.DefaultView.AllowNew = False
                 Return table.DefaultView
             End Get
         End Property
