@@ -2,6 +2,8 @@ Imports OpenNETCF.Windows.Forms
 
 Public Class About
 
+    Dim Scaled As Boolean
+
     Public Sub New()
         MyBase.New()
 
@@ -13,7 +15,9 @@ Public Class About
     End Sub
 
     Private Sub About_Activated(ByVal sender As Object, ByVal e As System.EventArgs) Handles Me.Activated
-        Set_resolution()
+        ' Once only: each Scale multiplies the layout that is there.
+        If Not Scaled Then Set_resolution()
+        Scaled = True
     End Sub
 
     ''' <summary>

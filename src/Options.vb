@@ -6,6 +6,8 @@ Imports Microsoft.Win32
 Public Class Options
     Inherits System.Windows.Forms.Form
 
+    Dim Opened As Boolean
+
     Public Sub New()
         MyBase.New()
 
@@ -17,6 +19,10 @@ Public Class Options
     End Sub
 
     Private Sub Options_Activated(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MyBase.Activated
+        ' Only the first activation: a later one, as after the help window, would scale the layout
+        ' again and replace what the box holds with the saved e-mail.
+        If Opened Then Exit Sub
+        Opened = True
         Call Set_resolution()
         ' Creating the key with an empty e-mail on first run lets the read below find it, and the
         ' empty value replaces the designer's placeholder text.

@@ -73,6 +73,8 @@ End Module
 
 Public Class Welcome
 
+    Dim Scaled As Boolean
+
     Public Shared Sub Main()
         Application.Run(My.Forms.Welcome)
     End Sub
@@ -107,7 +109,9 @@ Public Class Welcome
         If Registry.CurrentUser.OpenSubKey("SOFTWARE\Evtanex.com\OLLE").GetValue("qs") = "" Then
             Me.ContinueButton.Enabled = False
         End If
-        Set_resolution()
+        ' Once only: each Scale multiplies the layout that is there.
+        If Not Scaled Then Set_resolution()
+        Scaled = True
     End Sub
 
     Private Sub AboutMenu_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles AboutMenu.Click

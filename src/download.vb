@@ -6,6 +6,7 @@ Imports System.Net
 
 Public Class download
     Public Lang As String
+    Dim Scaled As Boolean
     Private Sub download_Activated(ByVal sender As Object, ByVal e As System.EventArgs) Handles Me.Activated
 
         'Set button images
@@ -22,7 +23,9 @@ Public Class download
 
         StatusUpdate("Select a language then press Download")
 
-        Set_resolution()
+        ' Once only: each Scale multiplies the layout that is there.
+        If Not Scaled Then Set_resolution()
+        Scaled = True
 
     End Sub
     Private Sub StatusUpdate(ByVal Status As String)

@@ -68,6 +68,13 @@ Public MustInherit Class FormTest
     End Function
 
     ''' <summary>
+    ''' Raises the form's Activated, as the window manager does when the user comes to it, or back.
+    ''' </summary>
+    Protected Shared Sub Activate(ByVal screen As Form)
+        GetType(Form).GetMethod("OnActivated", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).Invoke(screen, {EventArgs.Empty})
+    End Sub
+
+    ''' <summary>
     ''' Starts the program's main menu as Welcome.Main does.
     ''' </summary>
     Protected Shared Function MainMenu() As Welcome

@@ -1,4 +1,5 @@
 Imports System.Data.SqlServerCe
+Imports System.Linq
 Imports Xunit
 
 Public Class MainMenuTests
@@ -26,5 +27,26 @@ Public Class MainMenuTests
 
         about.Close()
         Assert.NotSame(menu, Shown(Of Welcome)())
+    End Sub
+
+    Private Shared Function Layout(ByVal screen As Form) As String
+        Return String.Join(";", screen.Controls.Cast(Of Control)().Select(Function(c) c.Bounds.ToString()))
+    End Function
+
+    ''' <summary>
+    ''' On the test command's screen, twice the 240x320 design, the first activation scales each
+    ''' screen and later ones, as after the help window closes, leave it so.
+    ''' </summary>
+    <Fact()> Public Sub EachScreenScalesOnceHoweverOftenItIsActivated()
+        For Each screen As Form In {New Welcome, New About, New Options, New download}
+            Using screen
+                Dim design As String = Layout(screen)
+                Activate(screen)
+                Dim scaled As String = Layout(screen)
+                Assert.NotEqual(design, scaled)
+                Activate(screen)
+                Assert.Equal(scaled, Layout(screen))
+            End Using
+        Next
     End Sub
 End Class
