@@ -9,15 +9,15 @@ Public Class download
     Dim Scaled As Boolean
     Private Sub download_Activated(ByVal sender As Object, ByVal e As System.EventArgs) Handles Me.Activated
 
-        'Set button images
+        'Set button images, the chosen language's selected
         Me.EnglishButton.ImageList = Welcome.ImageList1
-        Me.EnglishButton.ImageIndex = 0
+        Me.EnglishButton.ImageIndex = If(Lang = "English", 1, 0)
         Me.GermanButton.ImageList = Welcome.ImageList1
-        Me.GermanButton.ImageIndex = 0
+        Me.GermanButton.ImageIndex = If(Lang = "German", 1, 0)
         Me.ItalianButton.ImageList = Welcome.ImageList1
-        Me.ItalianButton.ImageIndex = 0
+        Me.ItalianButton.ImageIndex = If(Lang = "Italian", 1, 0)
         Me.SpanishButton.ImageList = Welcome.ImageList1
-        Me.SpanishButton.ImageIndex = 0
+        Me.SpanishButton.ImageIndex = If(Lang = "Spanish", 1, 0)
         Me.DownloadButton.ImageList = Welcome.ImageList1
         Me.DownloadButton.ImageIndex = 0
 
