@@ -110,15 +110,12 @@ Namespace System.Data.SqlServerCe
         Friend Sub New(ByVal connection As SqlCeConnection, ByVal table As DataTable)
             Me.connection = connection
             Me.table = table
+            ' A row added to the view would not reach the database, so it takes none; Insert adds them.
+            table.DefaultView.AllowNew = False
         End Sub
 
-        ''' <summary>
-        ''' The rows read, to bind to. A row added to this copy would not reach the database, so it
-        ''' takes none; Insert adds them.
-        ''' </summary>
         Public ReadOnly Property ResultSetView As DataView
             Get
-                table.DefaultView.AllowNew = False
                 Return table.DefaultView
             End Get
         End Property
