@@ -68,10 +68,11 @@ Public MustInherit Class FormTest
     End Function
 
     ''' <summary>
-    ''' Raises the form's Activated, as the window manager does when the user comes to it, or back.
+    ''' Raises a control's event through its protected On method, as the user's input or the window
+    ''' manager does: "OnActivated" when the user comes to a form, or back, "OnClick" for a tap.
     ''' </summary>
-    Protected Shared Sub Activate(ByVal screen As Form)
-        GetType(Form).GetMethod("OnActivated", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).Invoke(screen, {EventArgs.Empty})
+    Protected Shared Sub Raise(ByVal target As Control, ByVal onMethod As String, ByVal e As EventArgs)
+        target.GetType().GetMethod(onMethod, Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).Invoke(target, {e})
     End Sub
 
     ''' <summary>

@@ -41,10 +41,10 @@ Public Class MainMenuTests
         For Each screen As Form In {New Welcome, New About, New Options, New download}
             Using screen
                 Dim design As String = Layout(screen)
-                Activate(screen)
+                Raise(screen, "OnActivated", EventArgs.Empty)
                 Dim scaled As String = Layout(screen)
                 Assert.NotEqual(design, scaled)
-                Activate(screen)
+                Raise(screen, "OnActivated", EventArgs.Empty)
                 Assert.Equal(scaled, Layout(screen))
             End Using
         Next

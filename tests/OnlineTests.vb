@@ -50,7 +50,7 @@ Public Class OnlineTests
         Assert.Equal("", options.LoginEmail.Text)
 
         options.LoginEmail.Text = Registered
-        Activate(options)
+        Raise(options, "OnActivated", EventArgs.Empty)
         options.Close()
         Assert.Equal(Registered, Registry.CurrentUser.OpenSubKey("SOFTWARE\Evtanex.com").GetValue("email"))
         Shown(Of Welcome)().OptionsButton.PerformClick()

@@ -44,16 +44,9 @@ Public Class TestJobTests
     ''' </summary>
     Private Shared Function Tap(ByVal choose As Choose, ByVal row As Integer) As Test
         choose.DataGrid1.CurrentCell = New DataGridCell(row, 0)
-        TapGrid(choose)
+        Raise(choose.DataGrid1, "OnClick", EventArgs.Empty)
         Return Shown(Of Test)()
     End Function
-
-    ''' <summary>
-    ''' Taps the Start new screen's grid where its current cell is.
-    ''' </summary>
-    Private Shared Sub TapGrid(ByVal choose As Choose)
-        GetType(Control).GetMethod("OnClick", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).Invoke(choose.DataGrid1, {EventArgs.Empty})
-    End Sub
 
     <Fact()> Public Sub StartNewListsEachPairAndARowOpensItsTest()
         Dim choose As Choose = StartNew()
@@ -77,7 +70,7 @@ Public Class TestJobTests
         Execute("DELETE FROM olletest")
         Dim choose As Choose = StartNew()
         Assert.Empty(Pairs(choose))
-        TapGrid(choose)
+        Raise(choose.DataGrid1, "OnClick", EventArgs.Empty)
         choose.Close()
 
         Dim menu As Welcome = Shown(Of Welcome)()
@@ -85,7 +78,7 @@ Public Class TestJobTests
         menu.StartNewButton.PerformClick()
         choose = Shown(Of Choose)()
         Assert.Equal("Database fatal error!", choose.StatusBar1.Text)
-        TapGrid(choose)
+        Raise(choose.DataGrid1, "OnClick", EventArgs.Empty)
         Assert.Empty(Application.OpenForms.OfType(Of Test)())
     End Sub
 
