@@ -385,10 +385,10 @@ Public Class Test
 
     Private Sub Set_resolution()
         ' Factors against the 240 by 320 layout; a 480 by 640 screen gives 2 on each axis.
-        Dim wf As Single = OpenNETCF.Windows.Forms.SystemInformation2.PrimaryMonitorSize.Height / 320
-        Dim hf As Single = OpenNETCF.Windows.Forms.SystemInformation2.PrimaryMonitorSize.Width / 240
+        Dim hf As Single = OpenNETCF.Windows.Forms.SystemInformation2.PrimaryMonitorSize.Height / 320
+        Dim wf As Single = OpenNETCF.Windows.Forms.SystemInformation2.PrimaryMonitorSize.Width / 240
 
-        Dim sf As New SizeF(hf, wf)
+        Dim sf As New SizeF(wf, hf)
 
         Me.Scale(sf)
     End Sub

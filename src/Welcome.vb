@@ -158,11 +158,10 @@ Public Class Welcome
         '''autoscale to various screen resolutions
         Dim newsize As SizeF
         Dim x, y As Single
-        ' The form was laid out for 240x320, so a 480x640 screen gives factors of 2 and 2. SizeF
-        ' takes the width first, hence y before x.
-        x = OpenNETCF.Windows.Forms.SystemInformation2.PrimaryMonitorSize.Height / 320
-        y = OpenNETCF.Windows.Forms.SystemInformation2.PrimaryMonitorSize.Width / 240
-        newsize = New SizeF(y, x)
+        ' The form was laid out for 240x320, so a 480x640 screen gives factors of 2 and 2.
+        y = OpenNETCF.Windows.Forms.SystemInformation2.PrimaryMonitorSize.Height / 320
+        x = OpenNETCF.Windows.Forms.SystemInformation2.PrimaryMonitorSize.Width / 240
+        newsize = New SizeF(x, y)
         Scale(newsize)
     End Sub
 
