@@ -90,7 +90,7 @@ Public Class Welcome
 
     Private Sub Welcome_Activated(ByVal sender As Object, ByVal e As System.EventArgs) Handles MyBase.Activated
         Dim SQLengine As New SqlCeEngine
-        SQLengine.LocalConnectionString = "" & "Data Source = " & "\My Documents\evtanex.sdf" & ";Password=" & ""
+        SQLengine.LocalConnectionString = "Data Source = \My Documents\evtanex.sdf;Password="
         Try
             ' With an empty Data Source the database is compacted in place. Failures are swallowed
             ' so the start screen still opens.
