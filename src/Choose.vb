@@ -69,7 +69,7 @@ Public Class Choose
     ''' <summary>
     ''' Click, double-click and key press all open the test for the current row.
     ''' </summary>
-    Private Sub DataGrid1_CurrentCellChanged(ByVal sender As Object, ByVal e As System.EventArgs) Handles DataGrid1.KeyPress, DataGrid1.DoubleClick, DataGrid1.Click
+    Private Sub DataGrid1_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles DataGrid1.KeyPress, DataGrid1.DoubleClick, DataGrid1.Click
         ' Column 0 is language and column 1 is topic, matching the SELECT order; both are set
         ' before Test is created. With no pair listed (an empty table, or the database error)
         ' there is no row to open.
