@@ -84,8 +84,8 @@ Public Class download
 
     Private Sub DownloadButton_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles DownloadButton.Click
 
-        Dim Mach_Key As New Guid()
-        Dim RequestString As Object
+        Dim Mach_Key As Guid
+        Dim RequestString As String
         RequestString = "http://www.vendor.example/olletestdownload.php?lang=" + Lang + "&email=" + Registry.CurrentUser.OpenSubKey("Software\Evtanex.com").GetValue("email") + "&machid="
         Mach_Key = DeviceManagement.GetDeviceGuid()
         Dim Uri As New Uri(RequestString + Mach_Key.ToString)
@@ -136,8 +136,6 @@ Public Class download
                         'result set
                         Dim rec As SqlCeUpdatableRecord
 
-                        Dim MathResult As Integer
-
                         'open the connection
                         Conn.Open()
 
@@ -154,8 +152,6 @@ Public Class download
                         'which returns the same field schema as the table
                         rec = Results.CreateRecord
 
-
-                        MathResult = 0
 
                         StatusUpdate("Updating database...")
 
