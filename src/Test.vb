@@ -203,7 +203,7 @@ Public Class Test
 
         If Folyt = True Then
             Dim tQs As String = Registry.CurrentUser.OpenSubKey("SOFTWARE\Evtanex.com\OLLE").GetValue("qs")
-            ' The final "#" yields one extra empty element, so qs is 52 long after a resume.
+            ' The final "#" yields one extra empty element, so qs is a slot longer than when saved.
             qs = tQs.Split("#"c)
 
             LastRecordNumber = 0
