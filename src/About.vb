@@ -2,8 +2,6 @@ Imports OpenNETCF.Windows.Forms
 
 Public Class About
 
-    Dim Scaled As Boolean
-
     Public Sub New()
         MyBase.New()
 
@@ -14,10 +12,11 @@ Public Class About
 
     End Sub
 
-    Private Sub About_Activated(ByVal sender As Object, ByVal e As System.EventArgs) Handles Me.Activated
-        ' Once only: each Scale multiplies the layout that is there.
-        If Not Scaled Then Set_resolution()
-        Scaled = True
+    ''' <summary>
+    ''' Scales once, on load: each Scale multiplies the layout that is there.
+    ''' </summary>
+    Private Sub About_Load(ByVal sender As Object, ByVal e As System.EventArgs) Handles Me.Load
+        Set_resolution()
     End Sub
 
     ''' <summary>

@@ -6,8 +6,6 @@ Imports Microsoft.Win32
 Public Class Options
     Inherits System.Windows.Forms.Form
 
-    Dim Opened As Boolean
-
     Public Sub New()
         MyBase.New()
 
@@ -18,11 +16,9 @@ Public Class Options
 
     End Sub
 
-    Private Sub Options_Activated(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MyBase.Activated
-        ' Only the first activation: a later one, as after the help window, would scale the layout
-        ' again and replace what the box holds with the saved e-mail.
-        If Opened Then Exit Sub
-        Opened = True
+    Private Sub Options_Load(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MyBase.Load
+        ' On load, not on each activation: a later one, as after the help window, would scale the
+        ' layout again and replace what the box holds with the saved e-mail.
         Call Set_resolution()
         ' Creating the key with an empty e-mail on first run lets the read below find it, and the
         ' empty value replaces the designer's placeholder text.

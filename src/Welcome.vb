@@ -73,8 +73,6 @@ End Module
 
 Public Class Welcome
 
-    Dim Scaled As Boolean
-
     Public Shared Sub Main()
         Application.Run(My.Forms.Welcome)
     End Sub
@@ -109,9 +107,13 @@ Public Class Welcome
         If Registry.CurrentUser.OpenSubKey("SOFTWARE\Evtanex.com\OLLE").GetValue("qs") = "" Then
             Me.ContinueButton.Enabled = False
         End If
-        ' Once only: each Scale multiplies the layout that is there.
-        If Not Scaled Then Set_resolution()
-        Scaled = True
+    End Sub
+
+    ''' <summary>
+    ''' Scales once, on load: each Scale multiplies the layout that is there.
+    ''' </summary>
+    Private Sub Welcome_Load(ByVal sender As Object, ByVal e As System.EventArgs) Handles MyBase.Load
+        Set_resolution()
     End Sub
 
     Private Sub AboutMenu_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles AboutMenu.Click

@@ -6,7 +6,6 @@ Imports System.Net
 
 Public Class download
     Public Lang As String
-    Dim Scaled As Boolean
     Private Sub download_Activated(ByVal sender As Object, ByVal e As System.EventArgs) Handles Me.Activated
 
         'Set button images, the chosen language's selected
@@ -23,10 +22,12 @@ Public Class download
 
         StatusUpdate("Select a language then press Download")
 
-        ' Once only: each Scale multiplies the layout that is there.
-        If Not Scaled Then Set_resolution()
-        Scaled = True
-
+    End Sub
+    ''' <summary>
+    ''' Scales once, on load: each Scale multiplies the layout that is there.
+    ''' </summary>
+    Private Sub download_Load(ByVal sender As Object, ByVal e As System.EventArgs) Handles Me.Load
+        Set_resolution()
     End Sub
     Private Sub StatusUpdate(ByVal Status As String)
         Me.StatusBar1.Text = Status

@@ -34,13 +34,14 @@ Public Class MainMenuTests
     End Function
 
     ''' <summary>
-    ''' On the test command's screen, twice the 240x320 design, the first activation scales each
-    ''' screen and later ones, as after the help window closes, leave it so.
+    ''' On the test command's screen, twice the 240x320 design, showing each screen scales it and
+    ''' activations, as after the help window closes, leave it so.
     ''' </summary>
     <Fact()> Public Sub EachScreenScalesOnceHoweverOftenItIsActivated()
         For Each screen As Form In {New Welcome, New About, New Options, New download}
             Using screen
                 Dim design As String = Layout(screen)
+                screen.Show()
                 Raise(screen, "OnActivated", EventArgs.Empty)
                 Dim scaled As String = Layout(screen)
                 Assert.NotEqual(design, scaled)
